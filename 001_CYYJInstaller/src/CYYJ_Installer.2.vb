@@ -239,15 +239,15 @@ Partial Public Class CYYJ_Installer
 
     End Sub
 
-    Private Sub Form_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
         Me.Focus()
     End Sub
 
-    Private Sub Form_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         HandleEnables()
     End Sub
 
-    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim sLine As String
         Const sSourceFile As String = "folders.txt"
         Dim srTextFile As System.IO.StreamReader = Nothing

@@ -1,6 +1,6 @@
 Imports System.Net
 
-Public Class CheckForUpdate_CYYJ
+Partial Public Class CheckForUpdate_CYYJ
 
     Private Const MAX_RETRYS As Integer = 2
 

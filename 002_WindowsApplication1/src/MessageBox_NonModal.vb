@@ -1,4 +1,4 @@
-Public Class MessageBox_NonModal
+Partial Public Class MessageBox_NonModal
     '***************************************************************************************
     '   ModulePurpose:  Provide a non-modal alternative to MsgBox
     '   Usage:  MessageBox_NonModal.MsgBox_NonModal(sMessage, nDelay, nClose, bAbortBtn)
