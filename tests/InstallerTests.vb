@@ -213,6 +213,36 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
+    Public Sub ProgressValueDropsToALoweredMaximumAndFoldersMoveWithTheirSubfolders()
+        Dim pbInstall As CYYJ_Installer.ProgressBar = CYYJ_Installer.My.MyProject.Forms.ProgressBar
+        pbInstall.NewProgressBar(8, "Installing")
+        pbInstall.IncProgressBar(5)
+        pbInstall.UpdateProgressBar(3, -1, "")
+        pbInstall.CloseProgressBar()
+
+        MakeFiles(sTemp, "Old\A\a.bgl", "Old\B\b.bgl", "Old\readme.txt", "New\x.txt")
+        frmInstaller.MoveFolder(sTemp & "\Old", sTemp & "\New")
+        Assert.Equal({"/A/a.bgl", "/B/b.bgl", "/readme.txt", "/x.txt"}, Directory.GetFiles(sTemp & "/New", "*", SearchOption.AllDirectories) _
+            .Select(Function(sFile) sFile.Substring(sTemp.Length + 4)).OrderBy(Function(s) s).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SceneryLibraryDeleteAsksOnceForEachEntryAndKeepsWhatIsRefused()
+        Dim sLibrary As String = sTemp & "/FS9/scenery.cfg"
+        MakeFiles(sTemp, "FS9\scenery.cfg")
+        File.WriteAllText(sLibrary, String.Join(vbCrLf, {"[Area.001]", "Title=A", "Local=CYYJ\A", "Layer=1", "[Area.002]", "Title=B", "Local=CYYJ\B", "Layer=2", _
+            "[Area.003]", "Title=D", "Local=CYYJ\D", "Layer=3", ""}))
+        frmInstaller.rbFS9.PerformClick()
+        frmInstaller.tbPath_FS.Text = sTemp & "\FS9"
+        Using mbAnswerer As New MsgBoxAnswerer("No", "Yes")
+            GetType(Installer).GetMethod("SceneryLibrary", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                .Invoke(frmInstaller, {sTemp & "\FS9\CYYJ", False, "", True, True})
+            Assert.Equal(3, mbAnswerer.Messages.Count)
+        End Using
+        Assert.Equal({"[Area.001]", "Title=A", "Local=CYYJ\A", "Layer=1"}, File.ReadAllLines(sLibrary))
+    End Sub
+
+    <Fact>
     Public Sub InstallChecksTheChoicesFirstAndInstallsNothing()
         Dim sFS As String = Path.Combine(sTemp, "FS9")
         MakeDistribution("FS9")

@@ -4,18 +4,19 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers each message box that opens while a test acts, as a user would, pressing the named
-''' button where the box has it and its only button otherwise, and keeps the messages it read.
+''' button where the box has it and its only button otherwise, and keeps the messages it read. The
+''' answers are given in turn; the last one answers the rest.
 ''' </summary>
 Friend Class MsgBoxAnswerer
     Implements IDisposable
 
     Friend ReadOnly Messages As New List(Of String)
-    Private ReadOnly sAnswer As String
+    Private ReadOnly sAnswers As String()
     Private ReadOnly tmrAnswer As New Timer With {.Interval = 100}
     Private ReadOnly colAnswered As New HashSet(Of Form)
 
-    Friend Sub New(Optional ByVal sAnswer As String = "OK")
-        Me.sAnswer = sAnswer
+    Friend Sub New(ByVal ParamArray sAnswers As String())
+        Me.sAnswers = If(sAnswers.Length = 0, {"OK"}, sAnswers)
         AddHandler tmrAnswer.Tick, AddressOf Answer
         tmrAnswer.Start()
     End Sub
@@ -25,6 +26,7 @@ Friend Class MsgBoxAnswerer
             If frmBox.GetType().Name = "MessageBoxForm" AndAlso colAnswered.Add(frmBox) Then
                 Messages.Add(CStr(frmBox.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frmBox)))
                 Dim colButtons = frmBox.Controls.OfType(Of Button)()
+                Dim sAnswer As String = sAnswers(Math.Min(Messages.Count, sAnswers.Length) - 1)
                 Dim btnAnswer = colButtons.FirstOrDefault(Function(btn) btn.Text.Replace("&", "") = sAnswer)
                 If btnAnswer Is Nothing Then btnAnswer = colButtons.Single()
                 btnAnswer.PerformClick()

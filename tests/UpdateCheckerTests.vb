@@ -89,9 +89,24 @@ Public Class UpdateCheckerTests
     End Sub
 
     <Fact>
-    Public Sub InstalledVersionIsTheMostRecent()
+    Public Sub InstalledVersionIsComparedPartByPartWithTheOfferedOne()
         usServer.Offer("2011.2|cyyj_2011.2.zip| Adds the new apron lighting.")
         Assert.Equal({"The most recent release of CYYJ is installed"}, Check("2011.2", "OK", 1))
+        usServer.Offer("2011.10|cyyj_2011.10.zip| Tenth.")
+        Assert.StartsWith("CYYJ Version 2011.10 is available.  Tenth.", Check("2011.9", "No", 1).Single())
+    End Sub
+
+    <Fact>
+    Public Sub NonModalMessageAskedForTwiceOpensOnceAndClosesItself()
+        MessageBox_NonModal.MsgBox_NonModal("first", 50, 200, False)
+        MessageBox_NonModal.MsgBox_NonModal("second", 50, 200, False)
+        Dim colOpened As New HashSet(Of Form)
+        WaitFor(Function()
+                    colOpened.UnionWith(Application.OpenForms.OfType(Of MessageBox_NonModal)())
+                    Return False
+                End Function, 1)
+        Assert.Single(colOpened)
+        Assert.Empty(Application.OpenForms.OfType(Of MessageBox_NonModal)())
     End Sub
 
     <Fact>

@@ -419,7 +419,8 @@ Partial Public Class CYYJ_Installer
                             iNext += 1
                             Exit While
                         End While
-                        iCount = iNext - 1
+                        ' Goes on after this Local line, or at the next header once the section is blanked.
+                        iCount = Math.Max(iCount, iNext - 2)
                     ElseIf sLocal.Equals(sLocalLine, StringComparison.OrdinalIgnoreCase) _
                         OrElse sLocal.Equals(sFolder & "\" & sLocalLine, StringComparison.OrdinalIgnoreCase) Then
                         If Not bCreate Then
@@ -682,7 +683,7 @@ Partial Public Class CYYJ_Installer
         If FolderExists(sFolder_Source, False) Then
             sFolder_Name = GetLastPathElement(sFolder_Source)
             For Each sSub In My.Computer.FileSystem.GetDirectories(sFolder_Source, FileIO.SearchOption.SearchTopLevelOnly)
-                My.Computer.FileSystem.MoveDirectory(sSub, sFolder_Dest & "\" & sFolder_Name, True)
+                My.Computer.FileSystem.MoveDirectory(sSub, sFolder_Dest & "\" & GetLastPathElement(sSub), True)
             Next
             For Each sSub In My.Computer.FileSystem.GetFiles(sFolder_Source, FileIO.SearchOption.SearchTopLevelOnly)
                 MoveFile(sSub, sFolder_Dest)

@@ -48,7 +48,8 @@ Partial Public Class ProgressBar
     End Sub
 
     ''' <summary>
-    ''' -1 for nMax or nValue, or an empty sInform, leaves that part unchanged.
+    ''' -1 for nMax or nValue, or an empty sInform, leaves that part unchanged; a value above a lowered
+    ''' maximum drops to it.
     ''' </summary>
     Public Sub UpdateProgressBar(ByVal nMax As Long, ByVal nValue As Long, ByVal sInform As String)
 
@@ -61,10 +62,10 @@ Partial Public Class ProgressBar
         End If
         If nValue <> -1 Then
             nPBValue = nValue
-            ' Value must lie within Minimum..Maximum or the assignment throws.
-            If nPBValue > nPBMax Then
-                nPBValue = nPBMax
-            End If
+        End If
+        ' Value must lie within Minimum..Maximum or the assignment throws.
+        If nPBValue > nPBMax Then
+            nPBValue = nPBMax
         End If
         If sInform <> "" Then
             sPBInform = sInform

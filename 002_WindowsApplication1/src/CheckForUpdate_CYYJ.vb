@@ -93,7 +93,7 @@ Partial Public Class CheckForUpdate_CYYJ
                     If data.GetUpperBound(0) >= 1 AndAlso data(0).Trim <> "" AndAlso data(1).Trim <> "" Then
 
                         Call Utilities.ReadTextFile("Version_CYYJ.txt", aryVer)
-                        If String.Compare(data(0), aryVer(0), StringComparison.InvariantCultureIgnoreCase) > 0 Then
+                        If CompareVersions(data(0), aryVer(0)) > 0 Then
 
                             '****** Get Remote file Name ***********************
                             sURL = data(1).Trim
@@ -126,9 +126,11 @@ Partial Public Class CheckForUpdate_CYYJ
 
                         Else
                             MsgBox("The most recent release of CYYJ is installed")
-
+                            Me.Close()
                         End If
 
+                    Else
+                        sMessage = "The update control file appears to be corrupt."
                     End If
 
                 Else
@@ -150,6 +152,13 @@ Partial Public Class CheckForUpdate_CYYJ
         End Try
 
     End Sub
+
+    ''' <summary>Compares versions part by part as numbers, so 2011.10 is newer than 2011.9; as text where one is no version.</summary>
+    Private Shared Function CompareVersions(ByVal sVer1 As String, ByVal sVer2 As String) As Integer
+        Dim ver1, ver2 As Version
+        If Version.TryParse(sVer1.Trim, ver1) AndAlso Version.TryParse(sVer2.Trim, ver2) Then Return ver1.CompareTo(ver2)
+        Return String.Compare(sVer1, sVer2, StringComparison.InvariantCultureIgnoreCase)
+    End Function
 
     Private Shared Function IsPlainFileName(ByVal sName As String) As Boolean
         Return sName.IndexOfAny(System.IO.Path.GetInvalidFileNameChars()) < 0

@@ -23,6 +23,7 @@ Partial Public Class MessageBox_NonModal
         'Wait before opening Message Box
         If nDelay = 0 Then nDelay = 10
 
+        If tmrMB IsNot Nothing Then tmrMB.Dispose()
         tmrMB = New Timer
         AddHandler tmrMB.Tick, AddressOf OpenMsgBox_NonModal
         tmrMB.Interval = nDelay
@@ -50,6 +51,7 @@ Partial Public Class MessageBox_NonModal
         frmMessageBox = New MessageBox_NonModal
         '****** Set delay in closing message box ********
         If nCloseAfter > 0 Then
+            RemoveHandler tmrMessageBox.Tick, AddressOf CloseMessageBox
             AddHandler tmrMessageBox.Tick, AddressOf CloseMessageBox
             tmrMessageBox.Interval = nCloseAfter
             tmrMessageBox.Start()
