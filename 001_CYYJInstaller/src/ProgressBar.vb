@@ -30,10 +30,10 @@ Partial Public Class ProgressBar
         CenterInform(sInform)
 
         ' update progress bar
-        If nPBMax > 2147483647 Then
+        If nPBMax > Integer.MaxValue Then
             ' Maximum is an Integer; larger counts are capped so the Long converts without
             ' overflow.
-            nPBMax = 2147483647
+            nPBMax = Integer.MaxValue
         End If
 
         ' update progress bar
@@ -56,8 +56,8 @@ Partial Public Class ProgressBar
         ' update progress bar
         If nMax <> -1 Then
             nPBMax = nMax
-            If nPBMax > 2147483647 Then
-                nPBMax = 2147483647
+            If nPBMax > Integer.MaxValue Then
+                nPBMax = Integer.MaxValue
             End If
         End If
         If nValue <> -1 Then
